@@ -142,7 +142,7 @@ Partial Public Class Form1
         ' Out-of-range or unparseable text keeps focus here, while valid text moves focus to the
         ' next box; only values strictly between 0 and 900 pass.
         If Not (myValue > 0 And myValue < 900) Then
-            tbCLen.Select()
+            e.Cancel = True
         Else
             tbCWid.Select()
         End If
@@ -161,7 +161,7 @@ Partial Public Class Form1
             myValue = -1
         End Try
         If Not (myValue > 0 And myValue < 900) Then
-            tbCWid.Select()
+            e.Cancel = True
         Else
             tbCThic.Select()
         End If
@@ -178,7 +178,7 @@ Partial Public Class Form1
             myValue = -1
         End Try
         If Not (myValue > 0 And myValue < 900) Then
-            tbCThic.Select()
+            e.Cancel = True
         Else
             tbNLen.Select()
         End If
@@ -195,7 +195,7 @@ Partial Public Class Form1
             myValue = -1
         End Try
         If Not (myValue > 0 And myValue < 900) Then
-            tbNLen.Select()
+            e.Cancel = True
         Else
             tbNWid.Select()
         End If
@@ -211,7 +211,7 @@ Partial Public Class Form1
             myValue = -1
         End Try
         If Not (myValue > 0 And myValue < 900) Then
-            tbNWid.Select()
+            e.Cancel = True
         Else
             tbNThic.Select()
         End If
@@ -228,12 +228,12 @@ Partial Public Class Form1
             myValue = -1
         End Try
         If Not (myValue > 0 And myValue < 900) Then
-            tbNThic.Select()
+            e.Cancel = True
         End If
     End Sub
 
     Private Sub tbZcenter_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) _
-    Handles tbNThic.Validating
+    Handles tbZcenter.Validating
         'Code to validate Text box data
         Dim myValue As Single = -1
 
@@ -243,7 +243,7 @@ Partial Public Class Form1
             myValue = -1
         End Try
         If Not (myValue > 0 And myValue < 900) Then
-            tbZcenter.Select()
+            e.Cancel = True
         Else
             btnOpenFile.Select()
         End If
@@ -253,6 +253,12 @@ Partial Public Class Form1
     Handles tbZcenter.TextChanged
         ' Any typing in the Z centre box enables Browse, and choosing a file then enables Resize.
         btnOpenFile.Enabled = True
+    End Sub
+
+    Private Sub Form1_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) _
+    Handles MyBase.Closing
+        ' A box that fails validation must not keep the window from closing.
+        e.Cancel = False
     End Sub
 
     Private Sub tbNThic_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbNThic.TextChanged
