@@ -115,7 +115,7 @@ Partial Public Class Form1
         Dim dialog As New OpenFileDialog
         dialog.Filter = "shp Files (*.shp)|*.shp"
         dialog.ShowDialog()
-        If dialog.FileName Is Nothing Then
+        If dialog.FileName = "" Then
             MsgBox("Please selcect a file", MsgBoxStyle.Exclamation, "Error")
             Return
         Else
