@@ -47,10 +47,10 @@ Partial Public Class Form1
         hFileReader2 = New IO.StreamReader(fFileName)
         hFileWriter2 = New IO.StreamWriter(fFileName & ".tmp")
 
-        ' When ReadLine returns Nothing, that line still reaches the Else branch and is written as
-        ' an empty line before the loop ends.
+        ' When ReadLine returns Nothing, the end of the file is reached and nothing more is written.
         Do
             perLine = hFileReader.ReadLine
+            If perLine Is Nothing Then Exit Do
             'Code to reseize X, Y, Z coords at the point G51
 
             If InStr(perLine, "G51") Then Continue Do
@@ -78,6 +78,7 @@ Partial Public Class Form1
 
         Do
             perLine = hFileReader2.ReadLine
+            If perLine Is Nothing Then Exit Do
 
             'Code to reseize X, Y, Z coords at the point G51
             If InStr(perLine, "G51") Then Continue Do
