@@ -41,10 +41,10 @@ Partial Public Class Form1
             fFileName = fFileName & "top.shp"
         End If
 
+        ' The partner file must exist beside the chosen one before any file is opened or written.
+        hFileReader2 = New IO.StreamReader(fFileName)
         hFileReader = New IO.StreamReader(myFile)
         hFileWriter = New IO.StreamWriter(myFile & ".tmp")
-        ' The partner file must exist beside the chosen one before any output is written.
-        hFileReader2 = New IO.StreamReader(fFileName)
         hFileWriter2 = New IO.StreamWriter(fFileName & ".tmp")
 
         ' When ReadLine returns Nothing, the end of the file is reached and nothing more is written.
