@@ -116,7 +116,9 @@ Partial Public Class Form1
         Dim dialog As New OpenFileDialog
         dialog.Filter = "shp Files (*.shp)|*.shp"
         dialog.ShowDialog()
-        If dialog.FileName = "" Then
+        ' A cancelled dialog leaves the name empty, and a name without "_" has no top or bottom
+        ' partner beside it.
+        If InStr(IO.Path.GetFileName(dialog.FileName), "_") = 0 Then
             MsgBox("Please selcect a file", MsgBoxStyle.Exclamation, "Error")
             Return
         Else
