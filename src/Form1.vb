@@ -120,6 +120,7 @@ Partial Public Class Form1
         ' partner beside it.
         If InStr(IO.Path.GetFileName(dialog.FileName), "_") = 0 Then
             MsgBox("Please selcect a file", MsgBoxStyle.Exclamation, "Error")
+            dialog.Dispose()
             Return
         Else
             myFile = dialog.FileName
@@ -128,6 +129,7 @@ Partial Public Class Form1
             btnResize.Enabled = True
             btnResize.Select()
         End If
+        dialog.Dispose()
 
 
     End Sub
