@@ -21,14 +21,14 @@ Partial Public Class Form1
         Dim hFileReader2 As IO.StreamReader
         ' Each factor is new over current, e.g. a current length of 72 and a new length of 75 give
         ' Y 1.042 in the G51 line.
-        Dim flen As Single = Single.Parse(CStr(CDbl(tbNLen.Text) / CDbl(tbCLen.Text)))
-        Dim fwid As Single = Single.Parse(CStr(CDbl(tbNWid.Text) / CDbl(tbCWid.Text)))
-        Dim fthic As Single = Single.Parse(CStr(CDbl(tbNThic.Text) / CDbl(tbCThic.Text)))
+        Dim flen As Single = CSng(CDbl(tbNLen.Text) / CDbl(tbCLen.Text))
+        Dim fwid As Single = CSng(CDbl(tbNWid.Text) / CDbl(tbCWid.Text))
+        Dim fthic As Single = CSng(CDbl(tbNThic.Text) / CDbl(tbCThic.Text))
         ' The scaling centre sits at half the new width and length, e.g. a new width of 20 writes
         ' I-10.
-        Dim newOriginX As Single = Single.Parse(CStr(CDbl(tbNWid.Text) / 2))
-        Dim newOriginY As Single = Single.Parse(CStr(CDbl(tbNLen.Text) / 2))
-        Dim newOriginZ As Single = Single.Parse(CStr(tbZcenter.Text))
+        Dim newOriginX As Single = CSng(CDbl(tbNWid.Text) / 2)
+        Dim newOriginY As Single = CSng(CDbl(tbNLen.Text) / 2)
+        Dim newOriginZ As Single = Single.Parse(tbZcenter.Text)
         Dim hFileWriter As IO.StreamWriter
         Dim hFileWriter2 As IO.StreamWriter
 
